@@ -110,9 +110,9 @@ Public Class 主窗体测试
             窗体.发送统计计数器 += 200
             引发(窗体.速度统计定时器, "OnTick", EventArgs.Empty)
             Assert.Equal("速度：500 Bytes/s", 窗体.速度统计.Text)
-            窗体.接收统计计数器 += 1500
+            窗体.接收统计计数器 += 1000
             引发(窗体.速度统计定时器, "OnTick", EventArgs.Empty)
-            Assert.Equal("速度：1.50 KB/s", 窗体.速度统计.Text)
+            Assert.Equal("速度：1.00 KB/s", 窗体.速度统计.Text)
         End Using
     End Sub
 
