@@ -1,7 +1,9 @@
 Imports System.IO
 
 Public Class 串口测试
+    ' 列出串口并点开程序端；收到的字节写到临时文件。
     Private Shared Function 打开程序端(窗体 As frmMain) As ToolStripItem
+        窗体.fileName = Path.GetTempFileName()
         引发(窗体.定时器, "OnTick", EventArgs.Empty)
         Dim 项 = 窗体.串口号.DropDownItems.Cast(Of ToolStripItem).Single(Function(m) m.Text = 程序端)
         项.PerformClick()
@@ -75,7 +77,6 @@ Public Class 串口测试
     <Fact>
     Sub 收到的字节显示计数并写入文件()
         Using 窗体 = 新主窗体(), 线 As New 串口线
-            窗体.fileName = Path.GetTempFileName()
             打开程序端(窗体)
             线.发给程序(窗体, "hi")
             Assert.Equal("hi", 窗体.接收文本.Text)
@@ -112,7 +113,6 @@ Public Class 串口测试
     <Fact>
     Sub 接收选项十六进制换行与时间戳()
         Using 窗体 = 新主窗体(), 线 As New 串口线
-            窗体.fileName = Path.GetTempFileName()
             打开程序端(窗体)
             窗体.接收十六进制显示.PerformClick()
             窗体.接收自动插入换行符.PerformClick()
@@ -136,7 +136,6 @@ Public Class 串口测试
     <Fact>
     Sub 暂停接收只停显示()
         Using 窗体 = 新主窗体(), 线 As New 串口线
-            窗体.fileName = Path.GetTempFileName()
             打开程序端(窗体)
             线.发给程序(窗体, "a")
             窗体.暂停接收.PerformClick()
