@@ -29,6 +29,8 @@ Public Class frmMain
         Dim lstr As String
         Dim lNowTime As Long = 0, cmToDel(0) As Char, lByteArray() As Byte
         Application.DoEvents() ' 这句用来显示状态栏
+        ' The port may have been closed, or its bytes read by an earlier queued call, meanwhile.
+        If Not 串口.IsOpen OrElse 串口.BytesToRead = 0 Then Exit Sub
         iCount = 串口.BytesToRead
         ReDim lByteArray(iCount - 1)
         串口.Read(lByteArray, 0, iCount)
@@ -74,9 +76,8 @@ Public Class frmMain
         '等到串口接收事件处理完以后，才将串口关闭
         '这样，既没有跨线程问题，就不报什么错，也不用加上Try Catch那么麻烦了
         Do
-            ' The loop pumps messages with DoEvents. A pending Invoke from the receive handler
-            ' needs the UI thread to run SerialDeal before it can set the flag back to True.
-            ' Without DoEvents, this wait and that Invoke would block each other.
+            ' The receive handler only queues SerialDeal with BeginInvoke and never waits for this
+            ' thread, so the flag goes back to True soon, even when this runs inside SerialDeal.
             If 可以关闭串口了 Then Exit Do
             Application.DoEvents()
         Loop
@@ -337,9 +338,9 @@ L0:
     Private Sub 串口_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles 串口.DataReceived
         On Error Resume Next
         可以关闭串口了 = False
-        ' DataReceived runs on a worker thread, so SerialDeal is run on the UI thread through
-        ' Invoke. The flag is False for the whole call so 安全关闭串口 waits until it returns.
-        Invoke(New ds_Serial(AddressOf SerialDeal))
+        ' DataReceived runs on a worker thread, so SerialDeal is queued to the UI thread with
+        ' BeginInvoke. Waiting for it with Invoke would block against closing the port on the UI thread.
+        BeginInvoke(New ds_Serial(AddressOf SerialDeal))
         可以关闭串口了 = True
     End Sub
 

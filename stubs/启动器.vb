@@ -4,6 +4,9 @@
 ' - Mono's TextBox shows its own right-click menu instead of its ContextMenuStrip, and leaves the shortcut
 '   keys of a ContextMenuStrip laid out by the designer unregistered. Once a form is open, this lets its
 '   text boxes' ContextMenuStrip show on right-click and registers their shortcut keys, as on Windows.
+' - Mono still runs calls queued by BeginInvoke after their form is gone, which Windows drops, and a DoEvents
+'   among them after the quit never returns, so the program could keep running with no window. When the
+'   main form has closed and no other form is open, this ends the process, as the program ends on Windows.
 ' It touches nothing else.
 Imports System.IO
 Imports System.IO.Ports
@@ -38,11 +41,16 @@ Module 启动器
         Loop
     End Sub
 
+    Private Sub 主窗体关闭后结束(sender As Object, e As FormClosedEventArgs)
+        If Application.OpenForms.Cast(Of Form).All(Function(f) f Is sender) Then Environment.Exit(0)
+    End Sub
+
     Private Sub 接上右键菜单(sender As Object, e As EventArgs)
         Dim 登记快捷键 = GetType(ToolStripManager).GetMethod("AddToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Static)
         For Each 窗体 As Form In Application.OpenForms
             If 已接上的窗体.Contains(窗体) Then Continue For
             已接上的窗体.Add(窗体)
+            If Not 窗体.Modal Then AddHandler 窗体.FormClosed, AddressOf 主窗体关闭后结束
             For Each 字段 In 窗体.GetType.GetFields(非公开)
                 Dim 文本框 = TryCast(字段.GetValue(窗体), TextBox)
                 If 文本框 Is Nothing OrElse 文本框.ContextMenuStrip Is Nothing Then Continue For

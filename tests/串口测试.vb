@@ -37,6 +37,17 @@ Public Class 串口测试
             项.PerformClick()
             Assert.False(窗体.串口.IsOpen)
             Assert.Equal("关闭：" & 程序端, 窗体.状态栏输出框.Text)
+            ' 数据到来时点它关闭：关闭在 SerialDeal 的 DoEvents 里运行，不能一直等下去（三秒后放开）。
+            项.PerformClick()
+            Dim 卡住 = False
+            Using 看门狗 As New Threading.Timer(Sub()
+                                                 卡住 = True
+                                                 窗体.可以关闭串口了 = True
+                                             End Sub, Nothing, 3000, Threading.Timeout.Infinite)
+                线.发给程序(窗体, "a", Sub() 项.PerformClick())
+            End Using
+            Assert.False(卡住)
+            Assert.False(窗体.串口.IsOpen)
         End Using
     End Sub
 
