@@ -35,12 +35,16 @@ Public Class frmMain
         ReDim lByteArray(iCount - 1)
         串口.Read(lByteArray, 0, iCount)
         '写文件
-        Dim bw As New BinaryWriter(New FileStream(fileName, FileMode.Append))
         ' Every chunk is appended to the file and counted before the pause check, so pausing only
-        ' stops the display.
-        bw.Write(lByteArray, 0, iCount)
-        bw.Flush()
-        bw.Close()
+        ' stops the display. A file that cannot be written stops neither the count nor the display.
+        Try
+            Dim bw As New BinaryWriter(New FileStream(fileName, FileMode.Append))
+            bw.Write(lByteArray, 0, iCount)
+            bw.Flush()
+            bw.Close()
+        Catch ex As Exception
+            状态栏显示一条消息("写文件失败：" & ex.Message)
+        End Try
         接收统计计数器 += iCount
         接收统计.Text = "接收：" & 接收统计计数器
         '先组成简单的字符串

@@ -93,6 +93,12 @@ Public Class 串口测试
             Assert.Equal("hi", 窗体.接收文本.Text)
             Assert.Equal("接收：2", 窗体.接收统计.Text)
             Assert.Equal("hi", File.ReadAllText(窗体.fileName))
+            ' 文件写不了（没有那个目录）时照样显示和计数
+            窗体.fileName = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "audio.pcm")
+            线.发给程序(窗体, "!")
+            Assert.Equal("hi!", 窗体.接收文本.Text)
+            Assert.Equal("接收：3", 窗体.接收统计.Text)
+            Assert.StartsWith("写文件失败：", 窗体.状态栏输出框.Text)
         End Using
     End Sub
 
