@@ -3,7 +3,7 @@ Imports System.IO.Ports
 Imports System.Text
 
 Public Class frmMain
-    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Long
+    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As UInteger
     Delegate Sub ds_Serial() ' 声明委托
     Public strLastOpenPort As String
     Public strLastBaudRate As New ToolStripMenuItem

@@ -3,9 +3,8 @@
 #include <stdint.h>
 #include <time.h>
 
-/* Milliseconds since the machine started, wrapping at 32 bits like Windows' DWORD,
-   returned 64 bits wide since frmMain declares it As Long. */
-uint64_t GetTickCount(void)
+/* Milliseconds since the machine started, a 32-bit count that wraps like Windows' DWORD. */
+uint32_t GetTickCount(void)
 {
     struct timespec t;
     clock_gettime(CLOCK_MONOTONIC, &t);
