@@ -127,8 +127,8 @@ L0:
         End If
         '通过检查上次串口列表和本次串口列表是否一致，来检查串口是否丢失
         Dim sp() As String = IO.Ports.SerialPort.GetPortNames()
-        ' A rebuild happens only when the number of ports changes.
-        If sp.Length = 上次串口列表.Length Then Exit Sub
+        ' A rebuild happens only when the list of ports changes.
+        If sp.SequenceEqual(上次串口列表) Then Exit Sub
         上次串口列表 = sp
         串口号.DropDownItems.Clear()
         '检查串口是否丢失
