@@ -6,7 +6,7 @@ Public Class frmMain
     Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As UInteger
     Delegate Sub ds_Serial() ' 声明委托
     Public strLastOpenPort As String
-    Public strLastBaudRate As New ToolStripMenuItem
+    Public itmLastBaudRate As New ToolStripMenuItem
     Public fileName = "D:\\audio.pcm"
     Public 上次串口列表(-1) As String
     Public 可以关闭串口了 As Boolean = True
@@ -119,7 +119,7 @@ L0:
     End Sub
 
     Private Sub 定时器_Tick(sender As Object, e As EventArgs) Handles 定时器.Tick
-        Dim lastPortIsLose As Boolean = (strLastOpenPort = "")
+        Dim lastPortNotLost As Boolean = (strLastOpenPort = "")
         ' A status message stays for 6 timer ticks, then the text reverts to ready.
         If 状态栏消息显示次数 < 状态栏消息停留时间 Then
             状态栏消息显示次数 += 1
@@ -139,14 +139,14 @@ L0:
             AddHandler m.Click, AddressOf 某个串口按下
             m.Text = s
             If s = strLastOpenPort Then
-                ' lastPortIsLose ends True when nothing was open or the open port is still listed.
+                ' lastPortNotLost ends True when nothing was open or the open port is still listed.
                 ' When it is False the port is closed below.
-                lastPortIsLose = True
+                lastPortNotLost = True
                 m.Checked = True
             End If
             串口号.DropDownItems.Add(m)
         Next
-        If lastPortIsLose Then
+        If lastPortNotLost Then
             状态栏显示一条消息("串口列表已更新")
         Else
             状态栏显示一条消息("串口丢失：" & 串口.PortName)
@@ -168,7 +168,7 @@ L0:
             ' raises an error that goes to L0.
             bd = Int(Val(自定义波特率.Text))
             串口.BaudRate = bd
-            strLastBaudRate.Checked = False
+            itmLastBaudRate.Checked = False
             波特率.Text = "波特率：" & 串口.BaudRate
             自定义波特率.Text = 串口.BaudRate
             自定义波特率.SelectAll()
@@ -183,20 +183,20 @@ L0:
     End Sub
 
     Private Sub 选择波特率菜单(sender As Object, e As EventArgs)
-        strLastBaudRate.Checked = False
+        itmLastBaudRate.Checked = False
         ' The chosen item is kept so the next choice, preset or custom, can uncheck it.
-        strLastBaudRate = DirectCast(sender, ToolStripMenuItem)
-        串口.BaudRate = CInt(strLastBaudRate.Text)
-        strLastBaudRate.Checked = True
+        itmLastBaudRate = DirectCast(sender, ToolStripMenuItem)
+        串口.BaudRate = CInt(itmLastBaudRate.Text)
+        itmLastBaudRate.Checked = True
         波特率.Text = "波特率：" & 串口.BaudRate
         自定义波特率.Text = 串口.BaudRate
         自定义波特率.SelectAll()
     End Sub
 
     Private Sub 接收格式设置_Click(sender As Object, e As EventArgs) Handles 接收十六进制显示.Click, 接收字符串显示.Click
-        Dim sms = DirectCast(sender, ToolStripMenuItem)
-        sms.Checked = True
-        If sms.Text = "字符串" Then
+        Dim itm = DirectCast(sender, ToolStripMenuItem)
+        itm.Checked = True
+        If itm.Text = "字符串" Then
             接收十六进制显示.Checked = False
         Else
             接收字符串显示.Checked = False
@@ -229,61 +229,61 @@ L0:
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The settings section is the exe path with backslashes replaced, so each copy keeps its
         ' own settings. The save loop must build the same key.
-        Dim imTheSetting As String = Application.ExecutablePath.Replace("\", "-")
+        Dim strSection As String = Application.ExecutablePath.Replace("\", "-")
         Dim ftPoint As New Point
         Dim ftSize As New Size
-        Dim cbData As Long() = {600, 1200, 2400, 4800, 9600, 14400, 19200, 28800, 38400, 43000, 57600, 76800, 115200,
+        Dim baudRates As Long() = {600, 1200, 2400, 4800, 9600, 14400, 19200, 28800, 38400, 43000, 57600, 76800, 115200,
               128000, 230400, 256000, 460800, 921600, 1382400}
         ' A missing or unparsable stored value skips just its line and keeps the designer default.
         On Error Resume Next
-        发送文本.Text = GetSetting(Application.ProductName, imTheSetting, "发送文本", 发送文本.Text)
-        发送文本.SelectionStart = GetSetting(Application.ProductName, imTheSetting, "发送文本光标位置", 发送文本.SelectionStart)
-        接收文本.Text = GetSetting(Application.ProductName, imTheSetting, "接收文本", 接收文本.Text)
-        接收文本.SelectionStart = GetSetting(Application.ProductName, imTheSetting, "接收文本光标位置", 接收文本.SelectionStart)
-        ftPoint.X = GetSetting(Application.ProductName, imTheSetting, "窗体位置x", Me.Location.X)
-        ftPoint.Y = GetSetting(Application.ProductName, imTheSetting, "窗体位置y", Me.Location.Y)
+        发送文本.Text = GetSetting(Application.ProductName, strSection, "发送文本", 发送文本.Text)
+        发送文本.SelectionStart = GetSetting(Application.ProductName, strSection, "发送文本光标位置", 发送文本.SelectionStart)
+        接收文本.Text = GetSetting(Application.ProductName, strSection, "接收文本", 接收文本.Text)
+        接收文本.SelectionStart = GetSetting(Application.ProductName, strSection, "接收文本光标位置", 接收文本.SelectionStart)
+        ftPoint.X = GetSetting(Application.ProductName, strSection, "窗体位置x", Me.Location.X)
+        ftPoint.Y = GetSetting(Application.ProductName, strSection, "窗体位置y", Me.Location.Y)
         Me.Location = ftPoint
-        ftSize.Width = GetSetting(Application.ProductName, imTheSetting, "窗体宽度", Me.Size.Width)
-        ftSize.Height = GetSetting(Application.ProductName, imTheSetting, "窗体高度", Me.Size.Height)
+        ftSize.Width = GetSetting(Application.ProductName, strSection, "窗体宽度", Me.Size.Width)
+        ftSize.Height = GetSetting(Application.ProductName, strSection, "窗体高度", Me.Size.Height)
         Me.Size = ftSize
-        分隔条.SplitterDistance = GetSetting(Application.ProductName, imTheSetting, "分隔条位置", 分隔条.SplitterDistance)
-        自定义波特率.Text = GetSetting(Application.ProductName, imTheSetting, "自定义波特率", 自定义波特率.Text)
+        分隔条.SplitterDistance = GetSetting(Application.ProductName, strSection, "分隔条位置", 分隔条.SplitterDistance)
+        自定义波特率.Text = GetSetting(Application.ProductName, strSection, "自定义波特率", 自定义波特率.Text)
         自定义波特率_KeyPress(Me, New KeyPressEventArgs(ChrW(Keys.Enter)))
-        串口.PortName = GetSetting(Application.ProductName, imTheSetting, "最后串口号", 串口.PortName)
-        Dim itm = New ToolStripMenuItem With {.Text = 串口.PortName}
+        串口.PortName = GetSetting(Application.ProductName, strSection, "最后串口号", 串口.PortName)
+        Dim itmPort = New ToolStripMenuItem With {.Text = 串口.PortName}
         ' strLastOpenPort is still empty here, so 某个串口按下 opens the port instead of toggling it
         ' off.
-        If CBool(GetSetting(Application.ProductName, imTheSetting, "串口是否打开", False)) Then
-            某个串口按下(itm, New System.EventArgs())
+        If CBool(GetSetting(Application.ProductName, strSection, "串口是否打开", False)) Then
+            某个串口按下(itmPort, New System.EventArgs())
         End If
-        接收自动插入换行符.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "接收自动插入换行符", 接收自动插入换行符.Checked))
+        接收自动插入换行符.Checked = CBool(GetSetting(Application.ProductName, strSection, "接收自动插入换行符", 接收自动插入换行符.Checked))
         接收区是否插入换行 = 接收自动插入换行符.Checked
-        接收自动插入时间戳.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "接收自动插入时间戳", 接收自动插入时间戳.Checked))
+        接收自动插入时间戳.Checked = CBool(GetSetting(Application.ProductName, strSection, "接收自动插入时间戳", 接收自动插入时间戳.Checked))
         接收区是否插入时间戳 = 接收自动插入时间戳.Checked
-        暂停接收.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "暂停接收", 暂停接收.Checked))
+        暂停接收.Checked = CBool(GetSetting(Application.ProductName, strSection, "暂停接收", 暂停接收.Checked))
         接收区是否暂停 = 暂停接收.Checked
-        接收字符串显示.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "接收字符串显示", 接收字符串显示.Checked))
+        接收字符串显示.Checked = CBool(GetSetting(Application.ProductName, strSection, "接收字符串显示", 接收字符串显示.Checked))
         接收区显示方式 = 接收字符串显示.Checked
-        接收十六进制显示.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "接收十六进制显示", 接收十六进制显示.Checked))
-        发送自动插入换行符.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "发送自动插入换行符", 发送自动插入换行符.Checked))
-        发送完毕后清空.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "发送完毕后清空", 发送完毕后清空.Checked))
-        Enter键发送.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "Enter键发送", Enter键发送.Checked))
-        窗口置顶.Checked = CBool(GetSetting(Application.ProductName, imTheSetting, "窗口置顶", 窗口置顶.Checked))
+        接收十六进制显示.Checked = CBool(GetSetting(Application.ProductName, strSection, "接收十六进制显示", 接收十六进制显示.Checked))
+        发送自动插入换行符.Checked = CBool(GetSetting(Application.ProductName, strSection, "发送自动插入换行符", 发送自动插入换行符.Checked))
+        发送完毕后清空.Checked = CBool(GetSetting(Application.ProductName, strSection, "发送完毕后清空", 发送完毕后清空.Checked))
+        Enter键发送.Checked = CBool(GetSetting(Application.ProductName, strSection, "Enter键发送", Enter键发送.Checked))
+        窗口置顶.Checked = CBool(GetSetting(Application.ProductName, strSection, "窗口置顶", 窗口置顶.Checked))
         Me.TopMost = 窗口置顶.Checked
-        Dim 接收文本字体名 As String = GetSetting(Application.ProductName, imTheSetting, "接收框字体名", 接收文本.Font.Name)
-        Dim 接收文本字体大小 As Single = CSng(GetSetting(Application.ProductName, imTheSetting, "接收框字体大小", 接收文本.Font.Size))
-        Dim 接收文本字体样式 As FontStyle = CInt(GetSetting(Application.ProductName, imTheSetting, "接收框字体样式", CInt(接收文本.Font.Style)))
+        Dim 接收文本字体名 As String = GetSetting(Application.ProductName, strSection, "接收框字体名", 接收文本.Font.Name)
+        Dim 接收文本字体大小 As Single = CSng(GetSetting(Application.ProductName, strSection, "接收框字体大小", 接收文本.Font.Size))
+        Dim 接收文本字体样式 As FontStyle = CInt(GetSetting(Application.ProductName, strSection, "接收框字体样式", CInt(接收文本.Font.Style)))
         接收文本.Font = New Font(接收文本字体名, 接收文本字体大小, 接收文本字体样式)
         发送文本.Font = 接收文本.Font
-        For Each cr In cbData
-            Dim itm1 = New ToolStripMenuItem With {.Text = cr}
-            AddHandler itm1.Click, AddressOf 选择波特率菜单
+        For Each baudRate In baudRates
+            Dim itmRate = New ToolStripMenuItem With {.Text = baudRate}
+            AddHandler itmRate.Click, AddressOf 选择波特率菜单
             ' The preset matching the current rate is checked and remembered as the last choice.
-            If 串口.BaudRate = itm1.Text Then
-                itm1.Checked = True
-                strLastBaudRate = itm1
+            If 串口.BaudRate = itmRate.Text Then
+                itmRate.Checked = True
+                itmLastBaudRate = itmRate
             End If
-            波特率.DropDownItems.Add(itm1)
+            波特率.DropDownItems.Add(itmRate)
         Next
     End Sub
 
@@ -292,7 +292,7 @@ L0:
         ' window, not the minimized one.
         Me.WindowState = FormWindowState.Normal
         ' IsOpen is read before the port is closed below, so it records the state at exit.
-        Dim imTheSetting(,) As String = {
+        Dim settings(,) As String = {
             {"发送文本", 发送文本.Text},
             {"发送文本光标位置", 发送文本.SelectionStart},
             {"接收文本", 接收文本.Text},
@@ -320,9 +320,9 @@ L0:
             {"text", "test"},
             {"text-", "test-"}
             }
-        For r = 0 To imTheSetting.GetLength(0) - 1
+        For r = 0 To settings.GetLength(0) - 1
             SaveSetting(
-                Application.ProductName, Application.ExecutablePath.Replace("\", "-"), imTheSetting(r, 0), imTheSetting(r, 1))
+                Application.ProductName, Application.ExecutablePath.Replace("\", "-"), settings(r, 0), settings(r, 1))
         Next
         安全关闭串口()
     End Sub
