@@ -115,7 +115,7 @@ Public Class frmMain
         串口号.Text = "串口号：" + strLastOpenPort
         Exit Sub
 L0:
-        MsgBox(Err.Description, 16)
+        MsgBox(Err.Description, vbCritical)
     End Sub
 
     Private Sub 定时器_Tick(sender As Object, e As EventArgs) Handles 定时器.Tick
