@@ -7,7 +7,7 @@ Public Class frmMain
     Delegate Sub ds_Serial() ' 声明委托
     Public strLastOpenPort As String
     Public itmLastBaudRate As New ToolStripMenuItem
-    Public fileName = "D:\\audio.pcm"
+    Public fileName = "D:\audio.pcm"
     Public 上次串口列表(-1) As String
     Public 可以关闭串口了 As Boolean = True
     Public 接收区显示方式 As Boolean = True
